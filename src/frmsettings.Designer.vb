@@ -26,6 +26,7 @@ Partial Class frmsettings
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmsettings))
         Me.trackbaropacity = New System.Windows.Forms.TrackBar()
         Me.lblopacity = New System.Windows.Forms.Label()
@@ -35,10 +36,14 @@ Partial Class frmsettings
         Me.pictwc = New System.Windows.Forms.PictureBox()
         Me.picshadow = New System.Windows.Forms.PictureBox()
         Me.Label2 = New System.Windows.Forms.Label()
+        Me.NotifyIcon1 = New System.Windows.Forms.NotifyIcon(Me.components)
+        Me.ContextMenuStrip1 = New System.Windows.Forms.ContextMenuStrip(Me.components)
+        Me.ExitToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         CType(Me.trackbaropacity, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.picdonate, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.pictwc, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.picshadow, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.ContextMenuStrip1.SuspendLayout()
         Me.SuspendLayout()
         '
         'trackbaropacity
@@ -121,6 +126,25 @@ Partial Class frmsettings
         Me.Label2.TabIndex = 52
         Me.Label2.Text = "*Donations are for the Developer and not affiliated with The Northwind Review."
         '
+        'NotifyIcon1
+        '
+        Me.NotifyIcon1.ContextMenuStrip = Me.ContextMenuStrip1
+        Me.NotifyIcon1.Icon = CType(resources.GetObject("NotifyIcon1.Icon"), System.Drawing.Icon)
+        Me.NotifyIcon1.Text = "Taskbar Shadow"
+        Me.NotifyIcon1.Visible = True
+        '
+        'ContextMenuStrip1
+        '
+        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ExitToolStripMenuItem})
+        Me.ContextMenuStrip1.Name = "ContextMenuStrip1"
+        Me.ContextMenuStrip1.Size = New System.Drawing.Size(94, 26)
+        '
+        'ExitToolStripMenuItem
+        '
+        Me.ExitToolStripMenuItem.Name = "ExitToolStripMenuItem"
+        Me.ExitToolStripMenuItem.Size = New System.Drawing.Size(93, 22)
+        Me.ExitToolStripMenuItem.Text = "Exit"
+        '
         'frmsettings
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
@@ -147,6 +171,7 @@ Partial Class frmsettings
         CType(Me.picdonate, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.pictwc, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.picshadow, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ContextMenuStrip1.ResumeLayout(False)
         Me.ResumeLayout(False)
         Me.PerformLayout()
 
@@ -159,4 +184,7 @@ Partial Class frmsettings
     Friend WithEvents pictwc As System.Windows.Forms.PictureBox
     Friend WithEvents picdonate As System.Windows.Forms.PictureBox
     Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents NotifyIcon1 As System.Windows.Forms.NotifyIcon
+    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ExitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
 End Class

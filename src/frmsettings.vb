@@ -294,7 +294,8 @@ Public Class frmsettings
 
     End Sub
 
-    Private Sub ExitToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ExitToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click
+        NotifyIcon1.Visible = False
         Application.Exit()
     End Sub
 

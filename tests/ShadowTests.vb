@@ -8,7 +8,6 @@ Public Class ShadowTests
     Private Function Start(ByVal rect As String) As frmshadow
         Environment.SetEnvironmentVariable("TASKBAR_RECT", rect)
         settings.Show()
-        Application.DoEvents()
         Return Application.OpenForms.OfType(Of frmshadow)().Single()
     End Function
 
@@ -46,9 +45,9 @@ Public Class ShadowTests
         Dim shadow = Start("0,1040,1920,1080")
         Dim expected = CType(shadow.BackgroundImage, Bitmap).GetPixel(0, 0).A * 51 \ 255
 
-        CType(settings.Controls("trackbaropacity"), TrackBar).Value = 51
+        settings.trackbaropacity.Value = 51
 
-        Assert.Equal("51", settings.Controls("lblopacity").Text)
+        Assert.Equal("51", settings.lblopacity.Text)
         Assert.InRange(CType(shadow.BackgroundImage, Bitmap).GetPixel(0, 0).A, expected - 1, expected + 1)
     End Sub
 
@@ -56,9 +55,18 @@ Public Class ShadowTests
     Public Sub OkHidesTheSettingsWindowAndLeavesTheShadow()
         Dim shadow = Start("0,1040,1920,1080")
 
-        CType(settings.Controls("Button1"), Button).PerformClick()
+        settings.Button1.PerformClick()
 
         Assert.False(settings.Visible)
         Assert.True(shadow.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub ExitClosesTheSettingsAndShadowWindows()
+        Start("0,1040,1920,1080")
+
+        settings.ExitToolStripMenuItem.PerformClick()
+
+        Assert.Empty(Application.OpenForms)
     End Sub
 End Class
