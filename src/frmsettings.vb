@@ -77,7 +77,7 @@ Public Class frmsettings
         Dim appBarData As New APPBARDATA()
         ' cbSize must hold the marshalled size of this structure before the call, so the shell
         ' knows how much of it to read and write.
-        appBarData.cbSize = CInt(System.Runtime.InteropServices.Marshal.SizeOf(appBarData))
+        appBarData.cbSize = Marshal.SizeOf(appBarData)
         appBarData.hWnd = taskBarHandle
         SHAppBarMessage(ABMsg.ABM_GETTASKBARPOS, appBarData)
         Select Case GetEdge(appBarData.rc)
