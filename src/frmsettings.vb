@@ -278,11 +278,11 @@ Public Class frmsettings
         Dim bmp2 As Bitmap
         Dim width As Integer
         width = Screen.PrimaryScreen.WorkingArea.Width + 900
-        Height = bmp.Height
-        bmp2 = New Bitmap(width, Height)
+        height = bmp.Height
+        bmp2 = New Bitmap(width, height)
         graph = Graphics.FromImage(bmp2)
         graph.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
-        graph.DrawImage(bmp, New Rectangle(0, 0, width, Height), New Rectangle(0, 0, bmp.Width, bmp.Height), GraphicsUnit.Pixel)
+        graph.DrawImage(bmp, New Rectangle(0, 0, width, height), New Rectangle(0, 0, bmp.Width, bmp.Height), GraphicsUnit.Pixel)
         graph.Dispose()
         bmp.Dispose()
 
