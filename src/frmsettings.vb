@@ -188,7 +188,7 @@ Public Class frmsettings
     ''' Before any load routine has created the shadow window, moving the slider only updates the
     ''' label.
     ''' </summary>
-    Private Sub trackbaropacity_ValueChanged1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles trackbaropacity.ValueChanged
+    Private Sub trackbaropacity_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles trackbaropacity.ValueChanged
         lblopacity.Text = trackbaropacity.Value.ToString()
 
         If alphaWindow IsNot Nothing Then
